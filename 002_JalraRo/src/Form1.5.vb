@@ -393,7 +393,7 @@ gestionerreur:
             strport = Strings.Right(obj.ProxyServer, Len(obj.ProxyServer) - InStr(6, obj.ProxyServer, ":"))
             str = Strings.Left(obj.ProxyServer, InStr(6, obj.ProxyServer, ":") - 1)
             str = Strings.Right(str, Len(str) - 7)
-            myCreds = New System.Net.NetworkCredential(obj.ProxyUser, obj.ProxyPass, obj.ProxyDomain)
+            myCreds = New System.Net.NetworkCredential(CStr(obj.ProxyUser), CStr(obj.ProxyPass), CStr(obj.ProxyDomain))
             webProxy = New System.Net.WebProxy(str, CInt(strport))
             webProxy.Credentials = myCreds
             request = System.Net.HttpWebRequest.Create(url)
