@@ -12,8 +12,9 @@ Public Class FormRun
 
     Public Sub New(Optional ByVal Ini As String = Nothing)
         Directory.CreateDirectory(Folder)
-        For Each Shipped As String In Directory.GetFiles(AppDomain.CurrentDomain.BaseDirectory, "*.xs*")
-            File.Copy(Shipped, Path.Combine(Folder, Path.GetFileName(Shipped)))
+        For Each Shipped As String In {"Resource1.resx", "news.xsl"}
+            Dim Built As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, Shipped)
+            If File.Exists(Built) Then File.Copy(Built, Path.Combine(Folder, Shipped))
         Next
         If Ini IsNot Nothing Then File.WriteAllText(Path.Combine(Folder, "JalraRo.ini"), Ini)
         Environment.CurrentDirectory = Folder
