@@ -499,8 +499,8 @@ Erreur:
         If pBehindProxy = True Then
 
 
-            Dim myProxy As New WebProxy("http://proxy.campus.example:8080/", True)
-            myProxy.Credentials = New NetworkCredential(CStr("<PROXY_USER>"), CStr("<PROXY_PASSWORD>"), CStr("<PROXY_DOMAIN>"))
+            Dim myProxy As New WebProxy(pProxyServer, True)
+            myProxy.Credentials = New NetworkCredential(pProxyuser, pProxyPass, pProxyDomain)
             ' Create a new request to the mentioned URL.
             Dim myWebRequest As WebRequest = WebRequest.Create(RssFeeder)
             myWebRequest.Proxy = myProxy
