@@ -165,7 +165,7 @@ LabelError:
 
         For Each K In Ini.GetKeys("JalraRo")
             If ExistKey = False Then
-                Ini.AddKey("HideUninstalledGames", "0", "JalraRo", False, Nothing)
+                Ini.AddKey("HideUninstalledGames", CType(CInt(Me.ChkHideUninstalledGames.Checked), String), "JalraRo", False, Nothing)
             End If
         Next K
 

@@ -1,8 +1,15 @@
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Reflection
+Imports System.Text
+Imports System.Threading.Tasks
+
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
 ''' Runs Form1 as the program does: shown, in a working folder of its own that holds what the
-''' build ships beside JalraRo.exe, and, when given, a JalraRo.ini.
+''' build ships beside JalraRo.exe, and, when given, a JalraRo.ini. The test drives it as a user
+''' would: clicks, a file dialog answered, the web addresses it opens recorded.
 ''' </summary>
 Public Class FormRun
     Implements IDisposable
@@ -33,9 +40,127 @@ Public Class FormRun
         Return String.Join("", Directory.GetFiles(Logs).Select(Function(F) File.ReadAllText(F)))
     End Function
 
+    ''' <summary>A game folder holding a script named as the game's executable, which records
+    ''' its working folder and its arguments. Returns the game's path as JalraRo keeps it.</summary>
+    Public Function MakeGame(ByVal GameFolder As String, ByVal Executable As String) As String
+        Dim Full As String = Path.Combine(Folder, "games", GameFolder)
+        Directory.CreateDirectory(Full)
+        MakeExecutable(Path.Combine(Full, Executable), "echo ""$(pwd -P) $*"" > " & Path.Combine(Folder, "launched.txt"))
+        ' Mono keeps the last "\" of the working folder that Launch passes, so it enters this link.
+        Process.Start(New ProcessStartInfo("/bin/ln", "-s '" & Path.GetFileName(Full) & "' '" & Full & "\'") With {.UseShellExecute = False}).WaitForExit()
+        Return Folder & "\games\" & GameFolder.Replace("/", "\") & "\" & Executable
+    End Function
+
+    Public Function Launched() As String
+        Dim Record As String = Path.Combine(Folder, "launched.txt")
+        For Wait As Integer = 1 To 100
+            If File.Exists(Record) AndAlso File.ReadAllText(Record).EndsWith(vbLf) Then Return File.ReadAllText(Record).TrimEnd()
+            Threading.Thread.Sleep(50)
+        Next
+        Return Nothing
+    End Function
+
+    Public Function Row(ByVal Game As String) As ListViewItem
+        Return Form.ListView1.Items.Cast(Of ListViewItem).First(Function(I) I.SubItems(2).Text = Game)
+    End Function
+
+    Public Sub SelectGame(ByVal Game As String)
+        Row(Game).Focused = True
+        Row(Game).Selected = True
+    End Sub
+
+    Public Shared Sub Click(ByVal Target As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, {EventArgs.Empty})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Clicks the browse button and answers the file dialog with FileName; returns
+    ''' whether a message box followed, which is then closed.</summary>
+    Public Function Browse(ByVal FileName As String) As Boolean
+        Dim Refused As Boolean
+        Dim Answering As New Timer With {.Interval = 200}
+        AddHandler Answering.Tick,
+            Sub()
+                For Each Shown As Form In Application.OpenForms.Cast(Of Form).Where(Function(F) F IsNot Form).ToList()
+                    Dim Name As ComboBox = Shown.Controls.OfType(Of ComboBox).FirstOrDefault(Function(C) C.DropDownStyle = ComboBoxStyle.DropDown)
+                    If Name Is Nothing Then
+                        Refused = True
+                        Shown.Close()
+                    Else
+                        Name.Text = FileName
+                        Shown.Controls.OfType(Of Button).First(Function(B) B.Text = "Open").PerformClick()
+                    End If
+                Next
+            End Sub
+        Answering.Start()
+        Form.btn_browse.PerformClick()
+        Answering.Dispose()
+        Return Refused
+    End Function
+
+    ''' <summary>Which of Addresses the program opens while Action runs. Mono's Process.Start
+    ''' first runs an address as a file under the working folder, so a recorder put there at
+    ''' each address stands in for the browser and the mail program.</summary>
+    Public Function Opened(ByVal Addresses As String(), ByVal Action As Action) As String()
+        Dim Record As String = Path.Combine(Folder, "opened.txt")
+        For Each Address As String In Addresses
+            Dim Recorder As String = Folder & "/" & Address
+            Directory.CreateDirectory(Path.GetDirectoryName(Recorder))
+            MakeExecutable(Recorder, "echo ""$0"" >> " & Record)
+        Next
+        Action()
+        Threading.Thread.Sleep(500)
+        If Not File.Exists(Record) Then Return {}
+        Return File.ReadAllLines(Record).Select(Function(Line) Line.Substring(Folder.Length + 1)).ToArray()
+    End Function
+
+    Private Shared Sub MakeExecutable(ByVal Script As String, ByVal Body As String)
+        File.WriteAllText(Script, "#!/bin/sh" & vbLf & Body & vbLf)
+        Process.Start("/bin/chmod", "+x """ & Script & """").WaitForExit()
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Form.Close()
         Form.Dispose()
         Application.DoEvents()
     End Sub
+End Class
+
+''' <summary>An HTTP server on 127.0.0.1 that answers one request with Body and keeps the
+''' request line.</summary>
+Public Class OneRequest
+    Private ReadOnly Listener As New TcpListener(IPAddress.Loopback, 0)
+    Private ReadOnly Answer As Task
+    Private Line As String
+
+    Public Sub New(ByVal Body As String)
+        Listener.Start()
+        Answer = Task.Run(
+            Sub()
+                Using Client As TcpClient = Listener.AcceptTcpClient()
+                    Dim Stream As NetworkStream = Client.GetStream()
+                    Dim Reader As New StreamReader(Stream)
+                    Line = Reader.ReadLine()
+                    Do While Reader.ReadLine() <> ""
+                    Loop
+                    Dim Content As Byte() = Encoding.UTF8.GetBytes(Body)
+                    Dim Head As Byte() = Encoding.ASCII.GetBytes("HTTP/1.0 200 OK" & vbCrLf & "Content-Length: " & Content.Length & vbCrLf & vbCrLf)
+                    Stream.Write(Head, 0, Head.Length)
+                    Stream.Write(Content, 0, Content.Length)
+                End Using
+            End Sub)
+    End Sub
+
+    Public ReadOnly Property Address As String
+        Get
+            Return "http://127.0.0.1:" & CType(Listener.LocalEndpoint, IPEndPoint).Port
+        End Get
+    End Property
+
+    ''' <summary>The request line, or Nothing when no request came within ten seconds.</summary>
+    Public Function RequestLine() As String
+        Dim Came As Boolean = Answer.Wait(10000)
+        Listener.Stop()
+        Return If(Came, Line, Nothing)
+    End Function
 End Class

@@ -1,7 +1,3 @@
-Imports System.Net
-Imports System.Net.Sockets
-Imports System.Text
-Imports System.Threading.Tasks
 Imports System.Xml
 Imports System.Xml.Xsl
 
@@ -38,31 +34,12 @@ Public Class NewsTests
 
     <Fact>
     Public Sub BehindAProxyTheFeedIsAskedOfTheProxySetInConfig()
-        Dim Proxy As New TcpListener(IPAddress.Loopback, 0)
-        Proxy.Start()
-        Dim Asked As String = Nothing
-        Dim Answer As Task = Task.Run(
-            Sub()
-                Using Client As TcpClient = Proxy.AcceptTcpClient()
-                    Dim Stream As NetworkStream = Client.GetStream()
-                    Dim Reader As New StreamReader(Stream)
-                    Asked = Reader.ReadLine()
-                    Do While Reader.ReadLine() <> ""
-                    Loop
-                    Dim Body As Byte() = Encoding.UTF8.GetBytes(Feed)
-                    Dim Head As Byte() = Encoding.ASCII.GetBytes("HTTP/1.0 200 OK" & vbCrLf & "Content-Length: " & Body.Length & vbCrLf & vbCrLf)
-                    Stream.Write(Head, 0, Head.Length)
-                    Stream.Write(Body, 0, Body.Length)
-                End Using
-            End Sub)
-        Dim Server As String = "http://127.0.0.1:" & CType(Proxy.LocalEndpoint, IPEndPoint).Port
-        Using Run As New FormRun(Settings("http://feed.example/news.xml", "BehindProxy=1" & vbLf & "ProxyServer=" & Server))
+        Dim Proxy As New OneRequest(Feed)
+        Using Run As New FormRun(Settings("http://feed.example/news.xml", "BehindProxy=1" & vbLf & "ProxyServer=" & Proxy.Address))
             Run.Form.PopulateNewsThread.Join()
-            Assert.True(Answer.Wait(10000))
-            Assert.Equal("GET http://feed.example/news.xml HTTP/1.1", Asked)
+            Assert.Equal("GET http://feed.example/news.xml HTTP/1.1", Proxy.RequestLine())
             Assert.Contains("<title>Second</title>", File.ReadAllText(Path.Combine(Run.Folder, "news.xml")))
         End Using
-        Proxy.Stop()
     End Sub
 
 End Class
