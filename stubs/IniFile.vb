@@ -28,10 +28,20 @@ Namespace IniFile
     Public Class IniFile
         Private ReadOnly Sections As New List(Of Section)
 
+        ' A missing file leaves the INI empty. Opening it, not File.Exists, tells whether it is
+        ' there, so that under Mono with MONO_IOMAP=all its name matches without regard to case.
         Public Sub New(ByVal Path As String, ByVal Load As Boolean)
-            If Not Load OrElse Not File.Exists(Path) Then Return
+            If Not Load Then Return
+            Dim Lines As String()
+            Try
+                Lines = File.ReadAllLines(Path)
+            Catch Missing As FileNotFoundException
+                Return
+            Catch Missing As DirectoryNotFoundException
+                Return
+            End Try
             Dim Current As Section = Nothing
-            For Each Line As String In File.ReadAllLines(Path)
+            For Each Line As String In Lines
                 Line = Line.Trim()
                 If Line.StartsWith("[") AndAlso Line.EndsWith("]") Then
                     Current = AddSection(Line.Substring(1, Line.Length - 2).Trim(), False)
