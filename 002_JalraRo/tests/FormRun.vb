@@ -70,7 +70,12 @@ Public Class FormRun
     End Sub
 
     Public Shared Sub Click(ByVal Target As Control)
-        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, {EventArgs.Empty})
+        Raise(Target, "OnClick", EventArgs.Empty)
+    End Sub
+
+    ''' <summary>Raises one of Target's events, such as OnMouseDown, as Windows Forms does.</summary>
+    Public Shared Sub Raise(ByVal Target As Control, ByVal OnEvent As String, ByVal Args As EventArgs)
+        GetType(Control).GetMethod(OnEvent, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Target, {Args})
         Application.DoEvents()
     End Sub
 

@@ -23,4 +23,15 @@ Public Class StartTests
         Assert.Contains("HideUninstalledGames=0", Run.IniLines())
     End Sub
 
+    <Fact>
+    Public Sub ALeftDragMovesTheBorderlessWindow()
+        Using Run As New FormRun("[JalraRo]" & vbLf & "GetNewsAtStartup=0")
+            Dim Before As Drawing.Point = Run.Form.Location
+            FormRun.Raise(Run.Form, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
+            FormRun.Raise(Run.Form, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 30, 25, 0))
+            FormRun.Raise(Run.Form, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 30, 25, 0))
+            Assert.Equal(New Drawing.Point(Before.X + 20, Before.Y + 15), Run.Form.Location)
+        End Using
+    End Sub
+
 End Class
