@@ -158,6 +158,7 @@ gestionerreur:
                 ' selection does not move.
                 If ListView1.SelectedItems(0).Index > 0 Then
                     ListView1.Items(CInt(ListView1.SelectedItems(0).Index) - 1).Selected = True
+                    ListView1.SelectedItems(0).Focused = True
                     ListView1.EnsureVisible(ListView1.SelectedItems(0).Index)
                     PopulateGameProperties(ListView1.SelectedItems(0).Index)
                 End If
@@ -190,6 +191,7 @@ gestionerreur:
 
                 If ListView1.SelectedItems(0).Index < ListView1.Items.Count - 1 Then
                     ListView1.Items(ListView1.SelectedItems(0).Index + 1).Selected = True
+                    ListView1.SelectedItems(0).Focused = True
                     ListView1.EnsureVisible(ListView1.SelectedItems(0).Index)
                     PopulateGameProperties(ListView1.SelectedItems(0).Index)
                 End If

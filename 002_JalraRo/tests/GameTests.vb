@@ -88,6 +88,21 @@ Public Class GameTests
     End Sub
 
     <Fact>
+    Public Sub TheNextArrowFocusesTheGameThatLaunchStarts()
+        Using Run As New FormRun(Settings)
+            File.AppendAllText(Path.Combine(Run.Folder, "JalraRo.ini"), "[Quake 3]" & vbLf & "Path=" & Run.MakeGame("Quake3", "quake3.exe") & vbLf &
+                               "[Quake 4]" & vbLf & "Path=" & Run.MakeGame("Quake4", "Quake4.exe"))
+            Run.Form.obj.PopulateParameters()
+            FormRun.Click(Run.Form.lblModlist)
+            Run.SelectGame("Quake 3")
+
+            FormRun.Click(Run.Form.Label4)
+            FormRun.Click(Run.Form.lbl_LaunchGame)
+            Assert.Equal(Path.Combine(Run.Folder, "games", "Quake4"), Run.Launched())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub WebLinksOpenTheGameAndTeamPages()
         Dim Pages As String() = {"http://www.ea.com/official/battlefield/1942/us/home.jsp", "http://www.gamenews.example/news/UT 2004/fr",
                                  "http://www.gamenews.example/news/Quake 3/en", "mailto:support@modportal.example", "http://www.teamsite.example",
