@@ -61,6 +61,7 @@ LabelError:
         On Error GoTo LabelError
 
         If Value = True Then
+            RefreshGameList()
             Dim I As Integer
             Dim Itemscount As Integer
 

@@ -33,6 +33,15 @@ Public Class GameTests
     End Sub
 
     <Fact>
+    Public Sub HidingBeforeTheModListWasOpenedLeavesTheInstalledGames()
+        Using Run As New FormRun(Settings & "[Quake 3]" & vbLf & "Path=C:\Games\Quake3\quake3.exe")
+            Run.Form.ChkHideUninstalledGames.Checked = True
+            FormRun.Click(Run.Form.lblModlist)
+            Assert.Equal({"Quake 3"}, Run.Form.ListView1.Items.Cast(Of ListViewItem).Select(Function(I) I.SubItems(2).Text))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SelectingAGameShowsItsPathOrTheWarningAndPreviousAndNextMoveTheSelection()
         Using Run As New FormRun(Settings & "[Quake 3]" & vbLf & "Path=C:\Games\Quake3\quake3.exe")
             FormRun.Click(Run.Form.lblModlist)
