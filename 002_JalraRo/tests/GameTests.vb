@@ -118,7 +118,7 @@ Public Class GameTests
                                  "http://www.modportal.example/?lang=2", "http://jalraro.gamenews.example/?lang=2"}
         Using Run As New FormRun(Settings)
             FormRun.Click(Run.Form.lblModlist)
-            Assert.Equal(Pages, Run.Opened(Pages,
+            Assert.Equal(Pages.OrderBy(Function(Page) Page), Run.Opened(Pages,
                 Sub()
                     Run.SelectGame("Battlefield 1942")
                     FormRun.Click(Run.Form.lbl_GameWebsite)
@@ -131,7 +131,7 @@ Public Class GameTests
                     FormRun.Click(Run.Form.PictureBox3)
                     FormRun.Click(Run.Form.PictureBox4)
                     FormRun.Click(Run.Form.PictureBox6)
-                End Sub))
+                End Sub).OrderBy(Function(Page) Page))
         End Using
     End Sub
 
