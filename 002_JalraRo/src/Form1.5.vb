@@ -406,6 +406,7 @@ gestionerreur:
         response = request.GetResponse()
         sr = New System.IO.StreamReader(response.GetResponseStream)
         Get_request = sr.ReadToEnd()
+        sr.Close()
         Exit Function
 ' On any failure the function returns Nothing, so callers get no response text. The reader is
 ' closed here only if it was already opened.

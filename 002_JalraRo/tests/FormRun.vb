@@ -131,28 +131,30 @@ Public Class FormRun
     End Sub
 End Class
 
-''' <summary>An HTTP server on 127.0.0.1 that answers one request with Body and keeps the
-''' request line.</summary>
+''' <summary>An HTTP server on 127.0.0.1 that answers Requests requests, one by one, with Body
+''' and keeps the last request line.</summary>
 Public Class OneRequest
     Private ReadOnly Listener As New TcpListener(IPAddress.Loopback, 0)
     Private ReadOnly Answer As Task
     Private Line As String
 
-    Public Sub New(ByVal Body As String)
+    Public Sub New(ByVal Body As String, Optional ByVal Requests As Integer = 1)
         Listener.Start()
         Answer = Task.Run(
             Sub()
-                Using Client As TcpClient = Listener.AcceptTcpClient()
-                    Dim Stream As NetworkStream = Client.GetStream()
-                    Dim Reader As New StreamReader(Stream)
-                    Line = Reader.ReadLine()
-                    Do While Reader.ReadLine() <> ""
-                    Loop
-                    Dim Content As Byte() = Encoding.UTF8.GetBytes(Body)
-                    Dim Head As Byte() = Encoding.ASCII.GetBytes("HTTP/1.0 200 OK" & vbCrLf & "Content-Length: " & Content.Length & vbCrLf & vbCrLf)
-                    Stream.Write(Head, 0, Head.Length)
-                    Stream.Write(Content, 0, Content.Length)
-                End Using
+                For Request As Integer = 1 To Requests
+                    Using Client As TcpClient = Listener.AcceptTcpClient()
+                        Dim Stream As NetworkStream = Client.GetStream()
+                        Dim Reader As New StreamReader(Stream)
+                        Line = Reader.ReadLine()
+                        Do While Reader.ReadLine() <> ""
+                        Loop
+                        Dim Content As Byte() = Encoding.UTF8.GetBytes(Body)
+                        Dim Head As Byte() = Encoding.ASCII.GetBytes("HTTP/1.0 200 OK" & vbCrLf & "Content-Length: " & Content.Length & vbCrLf & vbCrLf)
+                        Stream.Write(Head, 0, Head.Length)
+                        Stream.Write(Content, 0, Content.Length)
+                    End Using
+                Next
             End Sub)
     End Sub
 
@@ -162,7 +164,7 @@ Public Class OneRequest
         End Get
     End Property
 
-    ''' <summary>The request line, or Nothing when no request came within ten seconds.</summary>
+    ''' <summary>The last request line, or Nothing when not all the requests came within ten seconds.</summary>
     Public Function RequestLine() As String
         Dim Came As Boolean = Answer.Wait(10000)
         Listener.Stop()

@@ -112,6 +112,23 @@ Public Class GameTests
     End Sub
 
     <Fact>
+    Public Sub FiveLaunchesInARowEachReachTheStatsAddress()
+        Using Run As New FormRun(Settings)
+            File.AppendAllText(Path.Combine(Run.Folder, "JalraRo.ini"), "[Quake 3]" & vbLf & "Path=" & Run.MakeGame("Quake3", "quake3.exe"))
+            Run.Form.obj.PopulateParameters()
+            Dim Stats As New OneRequest("counted", 5)
+            Run.Form.StatsURL = Stats.Address & "/AddStat.php?game=[GAME]&mod=[MOD]"
+            FormRun.Click(Run.Form.lblModlist)
+            Run.SelectGame("Quake 3")
+
+            For Launch As Integer = 1 To 5
+                FormRun.Click(Run.Form.lbl_LaunchGame)
+            Next
+            Assert.StartsWith("GET /AddStat.php?game=Quake%203&mod=0 HTTP/", Stats.RequestLine())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub WebLinksOpenTheGameAndTeamPages()
         Dim Pages As String() = {"http://www.ea.com/official/battlefield/1942/us/home.jsp", "http://www.gamenews.example/news/UT 2004/fr",
                                  "http://www.gamenews.example/news/Quake 3/en", "mailto:support@modportal.example", "http://www.teamsite.example",
