@@ -14,10 +14,9 @@ Partial Public Class Form1
 
     Public ModsPanel As Boolean
     ''' <summary>
-    ''' Integer fields start at 0, which is also the first valid index, so an unset selection reads
-    ''' as the first entry.
+    ''' No row (-1) until a game's mods were browsed, so no game counts as last browsed before one was.
     ''' </summary>
-    Public SelectedGame As Integer
+    Public SelectedGame As Integer = -1
     Public SelectedModIndex As Integer
     Public LastGameSelected As Integer
 

@@ -26,6 +26,24 @@ Public Class ModTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub TheFirstGameWithoutModsShowsItsEmptyModsPanel()
+        Using Run As New FormRun("[JalraRo]" & vbLf & "Language=English" & vbLf & "GetNewsAtStartup=0" & vbLf)
+            Dim Game As String = Run.MakeGame("BF1942", "BF1942.exe")
+            Directory.CreateDirectory(Path.Combine(Run.Folder, "games", "BF1942", "Mods", "bf1942"))
+            File.AppendAllText(Path.Combine(Run.Folder, "JalraRo.ini"), "[Battlefield 1942]" & vbLf & "Path=" & Game)
+            Run.Form.obj.PopulateParameters()
+            FormRun.Click(Run.Form.lblModlist)
+            Assert.Same(Run.Form.ListView1.Items(0), Run.Row("Battlefield 1942"))
+            Run.SelectGame("Battlefield 1942")
+
+            Run.Form.Button3.PerformClick()
+            Dim Panels As Control.ControlCollection = Run.Form.Panel_Modlist.Controls
+            Assert.True(Panels.GetChildIndex(Run.Form.Panel_ModsProperties) < Panels.GetChildIndex(Run.Form.Panel_GamesProperties))
+            Assert.Equal("", Run.Log())
+        End Using
+    End Sub
+
     ''' <summary>Files is "path|content" pairs split by ";", under a games folder; "\n" is a new line.</summary>
     <Theory>
     <InlineData("Unreal Tournament 2004", "UT2004/System/UT2004.exe", "UT2004/DeathBall/UT2k4Mod.ini|[Mod]\nModTitle=""Death Ball""\nModDesc=A ball game\nModURL=http://deathball.example;UT2004/Textures/a.utx|", "DeathBall", "Death Ball", "A ball game", "http://deathball.example")>
