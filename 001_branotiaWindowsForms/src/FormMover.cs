@@ -123,10 +123,17 @@ namespace branotia.Windows.Forms
         }
 
         /// <summary>
-        /// The control must not be null, because subscribing to its events dereferences it.
+        /// The control must not be null, because subscribing to its events dereferences it. The
+        /// control given before, if any, stops dragging the form.
         /// </summary>
         private void setControlForm(Control Controle)
         {
+            if (this._Control != null)
+            {
+                this._Control.MouseMove -= Control_MouseMove;
+                this._Control.MouseUp -= Control_MouseUp;
+                this._Control.MouseDown -= Control_MouseDown;
+            }
             this._Control = Controle;
             this._Control.MouseMove += Control_MouseMove;
             this._Control.MouseUp += Control_MouseUp;
@@ -159,9 +166,9 @@ namespace branotia.Windows.Forms
             if (bMove)
             {
                 // The offset between the current point and the press point, both in the control's
-                // coordinates, is how far the mouse moved. A press at (10,5) and a move to (14,5)
-                // give (4,0).
-                _fMain.Location = _fMain.PointToScreen(new Point(e.X - iXDeb, e.Y - iYDeb));
+                // coordinates, is how far the mouse moved, and the form moves by that much. A press
+                // at (10,5) and a move to (14,5) give (4,0).
+                _fMain.Location = new Point(_fMain.Left + e.X - iXDeb, _fMain.Top + e.Y - iYDeb);
                 // A manual drag cancels any stored placement.
                 _FormPosition = Position.None;
             }

@@ -18,20 +18,29 @@ public class FormMoverTests
 
     private static readonly Point Start = new Point(38, 42);
 
-    private static Form Shown(Control control)
+    private static Form Shown(Control control, bool framed = false)
     {
         Form form = new Form { FormBorderStyle = FormBorderStyle.None, StartPosition = FormStartPosition.Manual, Location = Start, Size = new Size(300, 200) };
+        if (framed)
+        {
+            // Its client area starts below the title bar and the menu; without a window manager,
+            // Mono draws only the menu there.
+            form.FormBorderStyle = FormBorderStyle.Sizable;
+            form.Menu = new MainMenu(new[] { new MenuItem("File") });
+        }
         form.Controls.Add(control);
         form.Show();
         Application.DoEvents();
         return form;
     }
 
-    [Fact]
-    public void ALeftDragMovesTheFormByTheMouseOffsetAndARightPressMovesNothing()
+    [Theory]
+    [InlineData(false)]
+    [InlineData(true)]
+    public void ALeftDragMovesTheFormByTheMouseOffsetAndARightPressMovesNothing(bool framed)
     {
         Pad pad = new Pad { Bounds = new Rectangle(20, 30, 100, 50) };
-        using (Form form = Shown(pad))
+        using (Form form = Shown(pad, framed))
         {
             new FormMover(pad);
             pad.Press(MouseButtons.Right, 10, 5);
