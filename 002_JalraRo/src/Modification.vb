@@ -46,6 +46,7 @@ Public Class Modification
         ' logged. New still returns, and the object keeps whatever fields were set before the
         ' error.
         On Error GoTo ErrHandler
+        Dim FileReader As StreamReader
         pName = ModName
         Parent = Game
         ' pIndex is a Short, so an Index above 32767 overflows here and goes to ErrHandler before
@@ -74,13 +75,13 @@ Public Class Modification
                     End If
                 Next
             Case "Half-Life²"
-                Dim FileReader As New StreamReader(Parent.GetWorkingPath & "SteamApps\SourceMods\" & pName & "\gameinfo.txt", Encoding.Default)
+                FileReader = New StreamReader(Parent.GetWorkingPath & "SteamApps\SourceMods\" & pName & "\gameinfo.txt", Encoding.Default)
                 Dim Line, code As String
                 ' Loop Until tests after the body, so ReadLine runs at least once. At end of file
                 ' it returns Nothing, which compares equal to "" and is skipped.
                 Do
                     Line = FileReader.ReadLine()
-                    If Line = "" Then FileReader.ReadLine()
+                    If Line = "" Then Line = FileReader.ReadLine()
                     If Line <> "" Then
                         ' The key is found by dropping quotes and spaces, turning tabs into "|"
                         ' and cutting at the first "|" from position 2. For "game"<tab>"My Mod"
@@ -108,7 +109,7 @@ Public Class Modification
                 FileReader.Close()
 
             Case "Half-Life"
-                Dim FileReader As New StreamReader(Parent.GetWorkingPath & pName & "\liblist.gam", Encoding.Default)
+                FileReader = New StreamReader(Parent.GetWorkingPath & pName & "\liblist.gam", Encoding.Default)
                 Dim Line, Code As String
                 Do
                     Line = FileReader.ReadLine()
@@ -129,11 +130,11 @@ Public Class Modification
                 Loop Until FileReader.Peek = -1
                 FileReader.Close()
             Case "Battlefield 1942"
-                Dim FileReader As New StreamReader(Left(Parent.PathName, Len(Parent.PathName) - 10) & "\Mods\" & pName & "\init.con", Encoding.Default)
+                FileReader = New StreamReader(Left(Parent.PathName, Len(Parent.PathName) - 10) & "\Mods\" & pName & "\init.con", Encoding.Default)
                 Dim Line, Code As String
                 Do
                     Line = FileReader.ReadLine()
-                    If Line = "" Then FileReader.ReadLine()
+                    If Line = "" Then Line = FileReader.ReadLine()
                     If Line <> "" Then
                         ' As for Half-Life, a non-empty line without a space raises and ends the
                         ' read.
@@ -151,11 +152,11 @@ Public Class Modification
                 FileReader.Close()
             ' This uses the same init.con layout and parsing as Battlefield 1942.
             Case "BFV"
-                Dim FileReader As New StreamReader(Left(Parent.PathName, Len(Parent.PathName) - 10) & "\Mods\" & pName & "\init.con", Encoding.Default)
+                FileReader = New StreamReader(Left(Parent.PathName, Len(Parent.PathName) - 10) & "\Mods\" & pName & "\init.con", Encoding.Default)
                 Dim Line, Code As String
                 Do
                     Line = FileReader.ReadLine()
-                    If Line = "" Then FileReader.ReadLine()
+                    If Line = "" Then Line = FileReader.ReadLine()
                     If Line <> "" Then
                         Code = Left(Line, InStr(Line, " ") - 1)
                         Select Case Code
@@ -188,11 +189,11 @@ Public Class Modification
                 NodeList = Nothing
 
             Case "Serious Sam : 2nd Encounter"
-                Dim FileReader As New StreamReader(Left(Parent.GetWorkingPath, Len(Parent.GetWorkingPath) - 4) & "Mods\" & pName & ".des", Encoding.Default)
+                FileReader = New StreamReader(Left(Parent.GetWorkingPath, Len(Parent.GetWorkingPath) - 4) & "Mods\" & pName & ".des", Encoding.Default)
                 Dim Line As String
                 Do
                     Line = FileReader.ReadLine()
-                    If Line = "" Then FileReader.ReadLine()
+                    If Line = "" Then Line = FileReader.ReadLine()
                     If Line <> "" Then
                         ' Every non-empty line overwrites the title, so the last one in the file
                         ' wins.
@@ -202,11 +203,11 @@ Public Class Modification
                 FileReader.Close()
 
             Case "Quake 3", "Quake 4", "Doom 3", "Enemy Territory"
-                Dim FileReader As New StreamReader(Parent.GetWorkingPath & pName & "\description.txt", Encoding.Default)
+                FileReader = New StreamReader(Parent.GetWorkingPath & pName & "\description.txt", Encoding.Default)
                 Dim Line As String
                 Do
                     Line = FileReader.ReadLine()
-                    If Line = "" Then FileReader.ReadLine()
+                    If Line = "" Then Line = FileReader.ReadLine()
                     If Line <> "" Then
                         ' The same last-line-wins rule applies here.
                         pTitle = Line
@@ -217,11 +218,11 @@ Public Class Modification
                 Loop Until FileReader.Peek = -1
                 FileReader.Close()
             Case "Far Cry"
-                Dim FileReader As New StreamReader(Left(Parent.PathName, Len(Parent.PathName) - 16) & "\Mods\" & pName & "\moddesc.txt", Encoding.Default)
+                FileReader = New StreamReader(Left(Parent.PathName, Len(Parent.PathName) - 16) & "\Mods\" & pName & "\moddesc.txt", Encoding.Default)
                 Dim Line, Code As String
                 Do
                     Line = FileReader.ReadLine()
-                    If Line = "" Then FileReader.ReadLine()
+                    If Line = "" Then Line = FileReader.ReadLine()
                     If Line <> "" Then
                         ' The key includes the "=", which is why both the "_Title_=" and "_Title_
                         ' =" forms are listed.
@@ -275,6 +276,7 @@ Public Class Modification
         End If
         Exit Sub
 ErrHandler:
+        If Not FileReader Is Nothing Then FileReader.Close()
         Logs.LogMessage("Mod.new" & vbTab & _
                 "Erreur : " & Err.Number & vbTab & _
                 "Description : " & Err.Description & vbTab & _
