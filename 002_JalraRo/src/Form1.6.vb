@@ -114,7 +114,7 @@ LabelError:
             ListViewItem340.Tag = "0"
             ListViewItem357.Tag = "0"
             ListViewItem358.Tag = "0"
-            ListViewItem358.Tag = "0"
+            ListViewItem359.Tag = "0"
             RefreshGameList()
         End If
         Exit Sub
@@ -164,11 +164,9 @@ LabelError:
             End Select
         Next K
 
-        For Each K In Ini.GetKeys("JalraRo")
-            If ExistKey = False Then
-                Ini.AddKey("HideUninstalledGames", CType(CInt(Me.ChkHideUninstalledGames.Checked), String), "JalraRo", False, Nothing)
-            End If
-        Next K
+        If ExistKey = False Then
+            Ini.AddKey("HideUninstalledGames", CType(CInt(Me.ChkHideUninstalledGames.Checked), String), "JalraRo", False, Nothing)
+        End If
 
         ExistSect = False
         Ini.Save(obj.CurrentDirectory & "\JalraRo.ini")

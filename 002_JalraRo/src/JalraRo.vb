@@ -343,16 +343,15 @@ Erreur:
                     For Each ThisKey In O.GetKeys(thisgame.GetName())
                         If ThisKey.Name = "Path" Then
                             KeyFounded = True
-                        End If
-                        If Not KeyFounded Then
-                            O.AddKey("Path", thisgame.PathName, thisgame.GetName(), False, Nothing)
-                        Else
                             If ThisKey.Value <> thisgame.PathName Then
                                 ThisKey.Value = thisgame.PathName
                             End If
                         End If
-                        KeyFounded = False
                     Next
+                    If Not KeyFounded Then
+                        O.AddKey("Path", thisgame.PathName, thisgame.GetName(), False, Nothing)
+                    End If
+                    KeyFounded = False
                 End If
                 ' Reset for each game, because the loop above only ever sets it to True.
                 SectionFounded = False
@@ -434,38 +433,36 @@ Erreur:
                 End Select
 
             Next
-            For Each ThisKey In O.GetKeys("JalraRo")
-                If Not L Then
-                    O.AddKey("Language", "French", "JalraRo", False, Nothing)
-                End If
-                If Not EF Then
-                    O.AddKey("English RSSFeeder", "http://www.gamenews.example/RSS/en/news.xml", "JalraRo", False, Nothing)
-                End If
-                If Not FF Then
-                    O.AddKey("French RSSFeeder", "http://www.gamenews.example/RSS/fr/news.xml", "JalraRo", False, Nothing)
-                End If
-                If Not GI Then
-                    O.AddKey("GetNewsInterval", "1800000", "JalraRo", False, Nothing)
-                End If
-                If Not G Then
-                    O.AddKey("GetNewsAtStartup", "1", "JalraRo", False, Nothing)
-                End If
-                If Not BP Then
-                    O.AddKey("BehindProxy", "0", "JalraRo", False, Nothing)
-                End If
-                If Not PS Then
-                    O.AddKey("ProxyServer", "", "JalraRo", False, Nothing)
-                End If
-                If Not PU Then
-                    O.AddKey("ProxyUser", "", "JalraRo", False, Nothing)
-                End If
-                If Not PP Then
-                    O.AddKey("ProxyPass", "", "JalraRo", False, Nothing)
-                End If
-                If Not PD Then
-                    O.AddKey("ProxyDomain", "", "JalraRo", False, Nothing)
-                End If
-            Next
+            If Not L Then
+                O.AddKey("Language", "French", "JalraRo", False, Nothing)
+            End If
+            If Not EF Then
+                O.AddKey("English RSSFeeder", "http://www.gamenews.example/RSS/en/news.xml", "JalraRo", False, Nothing)
+            End If
+            If Not FF Then
+                O.AddKey("French RSSFeeder", "http://www.gamenews.example/RSS/fr/news.xml", "JalraRo", False, Nothing)
+            End If
+            If Not GI Then
+                O.AddKey("GetNewsInterval", "1800000", "JalraRo", False, Nothing)
+            End If
+            If Not G Then
+                O.AddKey("GetNewsAtStartup", "1", "JalraRo", False, Nothing)
+            End If
+            If Not BP Then
+                O.AddKey("BehindProxy", "0", "JalraRo", False, Nothing)
+            End If
+            If Not PS Then
+                O.AddKey("ProxyServer", "", "JalraRo", False, Nothing)
+            End If
+            If Not PU Then
+                O.AddKey("ProxyUser", "", "JalraRo", False, Nothing)
+            End If
+            If Not PP Then
+                O.AddKey("ProxyPass", "", "JalraRo", False, Nothing)
+            End If
+            If Not PD Then
+                O.AddKey("ProxyDomain", "", "JalraRo", False, Nothing)
+            End If
             SectionFounded = False
         End If
 
