@@ -134,8 +134,8 @@ e0:
         Dim re As ResXResourceReader
         Dim el As System.Collections.DictionaryEntry
 
-        ' The resource file is opened relative to the current working directory.
-        re = New ResXResourceReader("Resource1.resx")
+        ' The resource file ships beside the program, so it is found whatever the working directory.
+        re = New ResXResourceReader(System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Resource1.resx"))
         Dim dict As System.Collections.IDictionaryEnumerator = re.GetEnumerator
         Dim control As String
         While dict.MoveNext
@@ -180,6 +180,7 @@ e0:
         re = Nothing
         Exit Sub
 e0:
+        If Not re Is Nothing Then re.Close()
         Logs.LogMessage("Form1.FormTexts" & vbTab & "Erreur : " & Err.Number & vbTab & "Description : " & Err.Description & vbTab & "Ligne : " & Err.Erl & vbTab & "Source : " & Err.Source)
     End Sub
 

@@ -152,9 +152,8 @@ Erreur:
 
         Dim GameExe As String
 
-        ' The resource file is opened by a relative path, so it is looked up in the working
-        ' directory.
-        Dim Reader As New ResXResourceReader("Resource1.resx")
+        ' The resource file ships beside the program, so it is found whatever the working directory.
+        Dim Reader As New ResXResourceReader(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Resource1.resx"))
         For Each Entree In Reader
 
             ' Option Compare Text makes this prefix test, and the InStr searches below,
@@ -204,6 +203,7 @@ Erreur:
 
 
 Erreur:
+        If Not Reader Is Nothing Then Reader.Close()
         Logs.LogMessage("JalraRo.DetectGames" & vbTab & "Erreur : " & Err.Number & vbTab & "Description : " & Err.Description & vbTab & "Ligne : " & Err.Erl & vbTab & "Source : " & Err.Source)
         ' Only the success path sets True, so an error returns the default False.
         Return DetectGames
@@ -240,6 +240,7 @@ Erreur:
             ' GetValue returns Nothing when the value name is absent, and the result is converted
             ' to String.
             thisReturn = thisRegKey.GetValue(thisValueName)
+            thisRegKey.Close()
         Else
             GetRegValue = "Echec"
         End If
