@@ -398,7 +398,7 @@ e0:
             ' The chosen file name must equal the executable name shown in SubItems(1). Under
             ' Option Compare Text the check ignores case.
             If gamename <> ListView1.FocusedItem.SubItems(1).Text Then
-                MsgBox("")
+                MsgBox(IIf(obj.Language = "French", "Choisissez ", "Choose ") & ListView1.FocusedItem.SubItems(1).Text)
             Else
                 txtGamePathName.Text = savedialog.FileName
                 ' The game is saved right away, then RefreshGameList turns its row back to the
