@@ -50,8 +50,8 @@ gestionerreur:
         On Error GoTo gestionerreur
         obj.PopulateNews()
         ' Navigate runs only after obj.PopulateNews has returned, so the browser loads news.xml as
-        ' that call left it.
-        AxWebBrowser1.Navigate(obj.CurrentDirectory & "\news.xml")
+        ' that call left it. It runs on the thread that owns the browser, not on the news thread.
+        BeginInvoke(New Action(Of String)(AddressOf AxWebBrowser1.Navigate), obj.CurrentDirectory & "\news.xml")
         Exit Sub
 gestionerreur:
         LogMessage("Form1.PopulateNews" + vbTab + "Erreur : " & Err.Number & vbTab + "Description : " + Err.Description + vbTab + "Ligne : " + CStr(Err.Erl) + vbTab + "Source : " + Err.Source)

@@ -490,6 +490,10 @@ Erreur:
 
         Dim hrefValue As String
         Dim hrefAtt As String
+
+        Dim myWebResponse As WebResponse
+        Dim MySr As StreamReader
+        Dim MySw As StreamWriter
         ' With no resolver, Load does not fetch external DTDs or entities named in the feed.
         xmlDoc.XmlResolver = Nothing
         ' With a proxy, the feed is first saved to news_temp.xml and loaded from there. Without
@@ -503,13 +507,13 @@ Erreur:
             Dim myWebRequest As WebRequest = WebRequest.Create(RssFeeder)
             myWebRequest.Proxy = myProxy
             ' Get the associated response.
-            Dim myWebResponse As WebResponse = myWebRequest.GetResponse()
+            myWebResponse = myWebRequest.GetResponse()
             ' Read the response stream.
             Dim responseStream As Stream = myWebResponse.GetResponseStream()
 
-            Dim MySr As StreamReader = New StreamReader(responseStream)
+            MySr = New StreamReader(responseStream)
             ' StreamWriter overwrites any earlier news_temp.xml and writes UTF-8.
-            Dim MySw As StreamWriter = New StreamWriter(pCurrentDirectory & "\news_temp.xml")
+            MySw = New StreamWriter(pCurrentDirectory & "\news_temp.xml")
 
             MySw.Write(MySr.ReadToEnd())
 
@@ -604,6 +608,12 @@ Erreur:
         Exit Sub
 
 Erreur:
+        ' Whatever was opened before the error is closed, so neither the connection nor a file stays
+        ' open.
+        If Not MySr Is Nothing Then MySr.Close()
+        If Not MySw Is Nothing Then MySw.Close()
+        If Not myWebResponse Is Nothing Then myWebResponse.Close()
+        If Not xmlWriter Is Nothing Then xmlWriter.Close()
         Logs.LogMessage("JalraRo.PopulateNews" & vbTab & "Erreur : " & Err.Number & vbTab & "Description : " & Err.Description & vbTab & "Ligne : " & Err.Erl & vbTab & "Source : " & Err.Source)
     End Sub
 
