@@ -125,6 +125,8 @@ Public Class FormRun
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        ' A news thread still running would log into the folder of the test after this one.
+        If Form.PopulateNewsThread.IsAlive Then Form.PopulateNewsThread.Join()
         Form.Close()
         Form.Dispose()
         Application.DoEvents()
