@@ -97,6 +97,7 @@ Partial Public Class Form1
     Friend WithEvents lbl_InfoJalraro As System.Windows.Forms.Label
     Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
     Friend WithEvents lbl_InfoFenvazo As System.Windows.Forms.Label
+    Friend WithEvents lbl_InfoGalveno As System.Windows.Forms.Label
     Friend WithEvents lbl_InfoPmods As System.Windows.Forms.Label
     Friend WithEvents Panel_About As System.Windows.Forms.Panel
     Friend WithEvents lbl_InfoResponsible As System.Windows.Forms.Label

@@ -3,10 +3,6 @@ Option Compare Text
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-#Region " Windows Form Designer generated code "
-
-#End Region
-
     ''' <summary>
     ''' The proxy fields can only be edited while the proxy box is checked.
     ''' </summary>
