@@ -3,7 +3,6 @@ Option Compare Text
 Imports System.IO
 Imports System.Xml
 Imports System.Text
-Imports branotia.Windows.Forms.Helper
 
 ''' <summary>
 ''' One add-on of an installed game. New fills the fields once from the game's own description file,
