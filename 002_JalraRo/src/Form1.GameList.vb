@@ -27,7 +27,7 @@ LabelError:
         Logs.LogMessage("Form1.ChkProxy_CheckedChanged" & vbTab & "Erreur : " & Err.Number & vbTab & "Description : " & Err.Description & vbTab & "Ligne : " & Err.Erl & vbTab & "Source : " & Err.Source)
     End Sub
 
-    Private Sub Label13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl_searchgamenews.Click
+    Private Sub lbl_searchgamenews_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl_searchgamenews.Click
         On Error GoTo LabelError
         Dim MovieName As String
         ' SelectedItems(0) fails when nothing is selected, so the error is logged and no page
@@ -50,7 +50,7 @@ LabelError:
         Exit Sub
 
 LabelError:
-        Logs.LogMessage("Form1.Label13_Click" & vbTab & "Erreur : " & Err.Number & vbTab & "Description : " & Err.Description & vbTab & "Ligne : " & Err.Erl & vbTab & "Source : " & Err.Source)
+        Logs.LogMessage("Form1.lbl_searchgamenews_Click" & vbTab & "Erreur : " & Err.Number & vbTab & "Description : " & Err.Description & vbTab & "Ligne : " & Err.Erl & vbTab & "Source : " & Err.Source)
     End Sub
 
     Private Sub HideUninstalledGames(ByVal Value As Boolean)
@@ -216,10 +216,10 @@ LabelError:
         Exit Sub
 
 LabelError:
-        Logs.LogMessage("Form1.PictureBox4_Click" & vbTab & "Erreur : " & Err.Number & vbTab & "Description : " & Err.Description & vbTab & "Ligne : " & Err.Erl & vbTab & "Source : " & Err.Source)
+        Logs.LogMessage("Form1.PictureBox6_Click" & vbTab & "Erreur : " & Err.Number & vbTab & "Description : " & Err.Description & vbTab & "Ligne : " & Err.Erl & vbTab & "Source : " & Err.Source)
     End Sub
 
-    Private Sub ListView1_SelectedIndexChanged_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.SelectedIndexChanged
+    Private Sub ListView1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.SelectedIndexChanged
         On Error GoTo LabelError
         ' SelectedIndexChanged also fires when the selection is cleared, so there may be no
         ' focused item.

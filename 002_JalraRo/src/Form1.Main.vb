@@ -184,20 +184,20 @@ e0:
         Logs.LogMessage("Form1.FormTexts" & vbTab & "Erreur : " & Err.Number & vbTab & "Description : " & Err.Description & vbTab & "Ligne : " & Err.Erl & vbTab & "Source : " & Err.Source)
     End Sub
 
-    Private Sub Label4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblNews.Click
+    Private Sub lblNews_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblNews.Click
         On Error GoTo e0
         OrganizeMenu("News")
         Exit Sub
 e0:
-        Logs.LogMessage("Form1.Label4_Click" & vbTab & "Erreur : " & Err.Number & vbTab & "Description : " & Err.Description & vbTab & "Ligne : " & Err.Erl & vbTab & "Source : " & Err.Source)
+        Logs.LogMessage("Form1.lblNews_Click" & vbTab & "Erreur : " & Err.Number & vbTab & "Description : " & Err.Description & vbTab & "Ligne : " & Err.Erl & vbTab & "Source : " & Err.Source)
     End Sub
 
-    Private Sub Label5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblModlist.Click
+    Private Sub lblModlist_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblModlist.Click
         On Error GoTo e0
         OrganizeMenu("Modlist")
         Exit Sub
 e0:
-        Logs.LogMessage("Form1.Label5_Click" & vbTab & "Erreur : " & Err.Number & vbTab & "Description : " & Err.Description & vbTab & "Ligne : " & Err.Erl & vbTab & "Source : " & Err.Source)
+        Logs.LogMessage("Form1.lblModlist_Click" & vbTab & "Erreur : " & Err.Number & vbTab & "Description : " & Err.Description & vbTab & "Ligne : " & Err.Erl & vbTab & "Source : " & Err.Source)
     End Sub
 
     Private Sub Button4_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)

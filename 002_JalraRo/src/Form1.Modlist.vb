@@ -105,7 +105,7 @@ gestionerreur:
         LogMessage("Form1.SelectedMod" + vbTab + "Erreur : " & Err.Number & vbTab + "Description : " + Err.Description + vbTab + "Ligne : " + CStr(Err.Erl) + vbTab + "Source : " + Err.Source)
     End Function
 
-    Private Sub Button3_Click1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         On Error GoTo gestionerreur
         ' Button3 switches between the mods panel and the game panel. Leaving the mods panel
         ' empties the list so the next opening rebuilds it.
@@ -174,7 +174,7 @@ gestionerreur:
     End Sub
 
     'Navigation 'Suivant'
-    Private Sub Label4_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label4.Click
+    Private Sub Label4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label4.Click
         On Error GoTo gestionerreur
         Select Case ModsPanel
             Case False 'In game browsing

@@ -298,7 +298,7 @@ ErrHandler:
         End If
         Exit Function
 ErrHandler:
-        Logs.LogMessage("Game.EliminateSpecialCharacter" & vbTab & _
+        Logs.LogMessage("Mod.EliminateSpecialCharacter" & vbTab & _
                 "Erreur : " & Err.Number & vbTab & _
                 "Description : " & Err.Description & vbTab & _
                 "Ligne : " & Err.Erl & vbTab & _

@@ -200,7 +200,7 @@ Public Class GameTests
         Using Run As New FormRun(Settings)
             FormRun.Click(Run.Form.lbl_searchgamenews)
             Dim Log As String = Path.Combine(Run.Folder, "Logs", "JalraRo_" & Replace(CStr(Today), "/", "") & ".log")
-            Assert.Contains(vbTab & "Form1.Label13_Click" & vbTab, File.ReadAllText(Log))
+            Assert.Contains(vbTab & "Form1.lbl_searchgamenews_Click" & vbTab, File.ReadAllText(Log))
         End Using
     End Sub
 
