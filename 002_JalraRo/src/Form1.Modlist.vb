@@ -16,7 +16,6 @@ Partial Public Class Form1
         obj.ProxyPass = txtProxyPass.Text
         obj.ProxyServer = txtProxyServer.Text
         obj.ProxyUser = txtProxyLogin.Text
-        obj.ProxyPass = txtProxyPass.Text
         ' Each list index stores a fixed GetNewsInterval value, and index 0 stores 0. Any other
         ' index, such as -1 when nothing is selected, leaves the previous value unchanged.
         Select Case lst_getnewsfrequency.SelectedIndex
@@ -61,7 +60,6 @@ gestionerreur:
         On Error GoTo gestionerreur
         ' A new thread is started on every tick so that obj.PopulateNews never runs on the UI
         ' thread.
-        PopulateNewsThread = Nothing
         PopulateNewsThread = New Thread(AddressOf PopulateNews)
         PopulateNewsThread.Start()
 
@@ -85,14 +83,10 @@ gestionerreur:
     'Function to know which mod is selected accordingly to the listbox2
     Private Function SelectedMod() As Modification
         On Error GoTo gestionerreur
-        Dim g_i As Integer
-        Dim m_i As Integer
         Dim G As Game
         Dim M As Modification
         For Each G In obj.MyGames
-            g_i = g_i + 1 'could avoid another loop with this simple addition
             For Each M In G.MyMods()
-                m_i = m_i + 1
                 If M.GetName = ListBox2.SelectedItem Then
                     Return M
                 End If
@@ -157,7 +151,7 @@ gestionerreur:
                 ' With no selected game, SelectedItems(0) raises an error that is logged, and the
                 ' selection does not move.
                 If ListView1.SelectedItems(0).Index > 0 Then
-                    ListView1.Items(CInt(ListView1.SelectedItems(0).Index) - 1).Selected = True
+                    ListView1.Items(ListView1.SelectedItems(0).Index - 1).Selected = True
                     ListView1.SelectedItems(0).Focused = True
                     ListView1.EnsureVisible(ListView1.SelectedItems(0).Index)
                     PopulateGameProperties(ListView1.SelectedItems(0).Index)
@@ -214,7 +208,7 @@ gestionerreur:
         LastGameSelected = Index
         ListBox2.Items.Clear()
         pic_ParentGame.Image = ImageList1.Images.Item(ListView1.Items(Index).ImageIndex)
-        lbl_ParentGameName.Text = ListView1.Items(ListView1.Items.Item(Index).Index).SubItems(2).Text
+        lbl_ParentGameName.Text = ListView1.Items(Index).SubItems(2).Text
 
         ' The item Tag indexes obj.MyGames, and 0 is handled as a game that was not found.
         If ListView1.Items(Index).Tag <> 0 Then
@@ -297,12 +291,10 @@ gestionerreur:
     Private Sub lbl_LaunchMod_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl_LaunchMod.Click
         On Error GoTo gestionerreur
         SelectedMod.Launch()
-        Dim a As String
-        a = StatsURL
         ' The mod is launched before the statistics call, so a failed report never stops the
         ' launch. [MOD] gets the title, or the name when the title is empty. The
         ' CompareMethod.Text replacements match the placeholders in any letter case.
-        Get_request(Replace(Replace(a, "[GAME]", SelectedMod.Parent.GetName, , , CompareMethod.Text), "[MOD]", IIf(SelectedMod.GetTitle <> "", SelectedMod.GetTitle, SelectedMod.GetName), , , CompareMethod.Text))
+        Get_request(Replace(Replace(StatsURL, "[GAME]", SelectedMod.Parent.GetName, , , CompareMethod.Text), "[MOD]", IIf(SelectedMod.GetTitle <> "", SelectedMod.GetTitle, SelectedMod.GetName), , , CompareMethod.Text))
         Exit Sub
 gestionerreur:
         LogMessage("Form1.lbl_LaunchMod_Click" + vbTab + "Erreur : " & Err.Number & vbTab + "Description : " + Err.Description + vbTab + "Ligne : " + CStr(Err.Erl) + vbTab + "Source : " + Err.Source)
@@ -418,15 +410,13 @@ gestionerreur:
     Private Sub lbl_LaunchGame_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl_LaunchGame.Click
         On Error GoTo gestionerreur
         Dim g As Game
-        Dim a As String
-        a = StatsURL
         For Each g In obj.MyGames
             ' The game is found by comparing its name with column 2 of the focused row.
-            If g.GetName = ListView1.Items(ListView1.FocusedItem.Index).SubItems(2).Text Then
+            If g.GetName = ListView1.FocusedItem.SubItems(2).Text Then
                 g.Launch()
                 ' A plain game launch reports "0" in place of a mod name. Exit For makes sure only
                 ' the first game with a matching name is launched and reported.
-                Get_request(Replace(Replace(a, "[GAME]", g.GetName, , , CompareMethod.Text), "[MOD]", "0", , , CompareMethod.Text))
+                Get_request(Replace(Replace(StatsURL, "[GAME]", g.GetName, , , CompareMethod.Text), "[MOD]", "0", , , CompareMethod.Text))
                 Exit For
             End If
         Next

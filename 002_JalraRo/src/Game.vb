@@ -128,7 +128,6 @@ Debug:
         Dim intIndex As Integer
         Dim strFolder As String
         Dim strFileName As String
-        Dim objFile As System.IO.File
         Dim oMod As Modification
 
         '-- Si on a déjà ajouté un mod, on fait un tour pour éviter tout doublon
@@ -137,7 +136,7 @@ Debug:
                 ' Removal is by position, and each removal shifts the later entries down by one.
                 ' Subtracting the number already removed gives the current position: indexes 1, 2,
                 ' 3 are removed at positions 1, 1, 1.
-                intRecord = CInt(CDbl(oMod.GetIndex()) - intIndex)
+                intRecord = CInt(oMod.GetIndex()) - intIndex
                 oMod.Destroy()
                 MyMods().Remove(intRecord)
                 intIndex = intIndex + 1
@@ -309,7 +308,6 @@ Debug:
                 Next
         End Select
 
-        objFile = Nothing
         Exit Sub
 Debug:
         LogMessage("Game.PopulateModlist" & vbTab & "Erreur : " & Err.Number & vbTab & "Description : " & Err.Description & vbTab & "Ligne : " & Err.Erl & vbTab & "Source : " & Err.Source)
@@ -320,14 +318,14 @@ Debug:
     '***********************************************************************************************************************
     Public Function GetWorkingPath() As String
         On Error GoTo Debug
-        Dim strBuffer As Object = pPathName         '-- Buffer de traitement
+        Dim strBuffer As String = pPathName         '-- Buffer de traitement
         ' Trims characters until the last backslash is at the end, so the result keeps it. For
         ' example, "C:\Games\UT\game.exe" gives "C:\Games\UT\". A path with no backslash shrinks
         ' to "", then Left raises an error that is logged, and the function returns Nothing.
-        While (Right(CStr(strBuffer), 1) <> "\")
-            strBuffer = Left(CStr(strBuffer), Len(strBuffer) - 1)
+        While (Right(strBuffer, 1) <> "\")
+            strBuffer = Left(strBuffer, Len(strBuffer) - 1)
         End While
-        GetWorkingPath = CStr(strBuffer)
+        GetWorkingPath = strBuffer
 
         Exit Function
 Debug:
@@ -347,11 +345,10 @@ Debug:
             For Each pModification In pMyMods
                 ' Same positional removal as in PopulateModlist: the recorded index minus the
                 ' number of entries already removed.
-                intRecord = CInt(CDbl(pModification.GetIndex()) - intIndex)
+                intRecord = CInt(pModification.GetIndex()) - intIndex
                 pModification.Destroy()
                 MyMods().Remove(intRecord)
                 intIndex = intIndex + 1
-                pModification.Destroy()
             Next
             ' Clearing the field lets a later MyMods call start from a new, empty collection.
             pMyMods = Nothing
