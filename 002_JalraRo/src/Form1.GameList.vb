@@ -29,23 +29,23 @@ LabelError:
 
     Private Sub lbl_searchgamenews_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbl_searchgamenews.Click
         On Error GoTo LabelError
-        Dim MovieName As String
+        Dim NewsName As String
         ' SelectedItems(0) fails when nothing is selected, so the error is logged and no page
         ' opens. The short name in column 4 is preferred, with the display name in column 2 as the
         ' fallback.
         If ListView1.SelectedItems(0).SubItems(4).Text <> "" Then
-            MovieName = ListView1.SelectedItems(0).SubItems(4).Text
+            NewsName = ListView1.SelectedItems(0).SubItems(4).Text
         Else
-            MovieName = ListView1.SelectedItems(0).SubItems(2).Text
+            NewsName = ListView1.SelectedItems(0).SubItems(2).Text
         End If
 
         ' Option Compare Text makes this match case-insensitive. Every language other than French
         ' gets the English page.
         Select Case obj.Language
             Case "French"
-                Process.Start("http://www.gamenews.example/news/" & MovieName & "/fr")
+                Process.Start("http://www.gamenews.example/news/" & NewsName & "/fr")
             Case Else
-                Process.Start("http://www.gamenews.example/news/" & MovieName & "/en")
+                Process.Start("http://www.gamenews.example/news/" & NewsName & "/en")
         End Select
         Exit Sub
 

@@ -223,12 +223,12 @@ e0:
             End If
         Next
 
-        Dim deepgame As Game
-        For Each deepgame In obj.MyGames
+        Dim G As Game
+        For Each G In obj.MyGames
             i += 1
             Dim k As Integer
             For k = 0 To ListView1.Items.Count - 1
-                If deepgame.GetName = ListView1.Items(k).SubItems(2).Text Then
+                If G.GetName = ListView1.Items(k).SubItems(2).Text Then
                     ' Tag gets the 1-based position of the game in obj.MyGames. Rows with no
                     ' matching game keep their previous Tag.
                     ListView1.Items(k).Tag = i
@@ -240,7 +240,7 @@ e0:
                 End If
             Next
         Next
-        deepgame = Nothing
+        G = Nothing
         Exit Sub
 e0:
         Logs.LogMessage("Form1.RefreshGameList" & vbTab & "Erreur : " & Err.Number & vbTab & "Description : " & Err.Description & vbTab & "Ligne : " & Err.Erl & vbTab & "Source : " & Err.Source)
@@ -375,42 +375,42 @@ e0:
         Dim k As Integer
         On Error GoTo e0
         'affiche la boite de dialogue pour indiquer l'exécutable du jeu
-        Dim savedialog As FileDialog = New OpenFileDialog
-        Dim gamename As String
+        Dim opendialog As FileDialog = New OpenFileDialog
+        Dim exename As String
         ' FocusedItem must be set. If it is Nothing, the error handler logs the error and the
         ' dialog never opens.
-        savedialog.FileName = ListView1.FocusedItem.SubItems(1).Text
+        opendialog.FileName = ListView1.FocusedItem.SubItems(1).Text
         ' The filter's display text is the expected executable name, and its pattern shows only
         ' .exe files.
-        savedialog.Filter = ListView1.FocusedItem.SubItems(1).Text & "|*.exe"
-        savedialog.CheckFileExists = True
+        opendialog.Filter = ListView1.FocusedItem.SubItems(1).Text & "|*.exe"
+        opendialog.CheckFileExists = True
 
-        If savedialog.ShowDialog = Windows.Forms.DialogResult.OK Then
-            gamename = savedialog.FileName
+        If opendialog.ShowDialog = Windows.Forms.DialogResult.OK Then
+            exename = opendialog.FileName
             'on vérifie que c'est bien l'éxécutable qui est sélectionné
-            While Strings.Right(gamename, 1) <> "\"
-                gamename = Strings.Left(gamename, Len(gamename) - 1)
+            While Strings.Right(exename, 1) <> "\"
+                exename = Strings.Left(exename, Len(exename) - 1)
                 k += 1
             End While
 
-            gamename = Strings.Right(savedialog.FileName, k)
+            exename = Strings.Right(opendialog.FileName, k)
 
             ' The chosen file name must equal the executable name shown in SubItems(1). Under
             ' Option Compare Text the check ignores case.
-            If gamename <> ListView1.FocusedItem.SubItems(1).Text Then
+            If exename <> ListView1.FocusedItem.SubItems(1).Text Then
                 MsgBox(IIf(obj.Language = "French", "Choisissez ", "Choose ") & ListView1.FocusedItem.SubItems(1).Text)
             Else
-                txtGamePathName.Text = savedialog.FileName
+                txtGamePathName.Text = opendialog.FileName
                 ' The game is saved right away, then RefreshGameList turns its row back to the
                 ' coloured icon.
-                obj.AddGame(savedialog.FileName, ListView1.FocusedItem.SubItems(2).Text)
+                obj.AddGame(opendialog.FileName, ListView1.FocusedItem.SubItems(2).Text)
                 obj.SaveParameters()
                 RefreshGameList()
                 Panel_GamesProperties.BringToFront()
             End If
         End If
-        savedialog.Dispose()
-        savedialog = Nothing
+        opendialog.Dispose()
+        opendialog = Nothing
         ' Game properties are reloaded whether or not a file was accepted.
         PopulateGameProperties(ListView1.FocusedItem.Index)
         Exit Sub

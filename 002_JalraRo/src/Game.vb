@@ -273,12 +273,12 @@ Debug:
                 strFolder = GetWorkingPath()
                 ' For this title, mods are .big archive files in the game folder itself, not
                 ' subfolders. The stock archives are excluded by name.
-                Dim strbad() As String = System.IO.Directory.GetFiles(strFolder)
-                For I = 0 To strbad.GetUpperBound(0)
+                Dim strcncfiles() As String = System.IO.Directory.GetFiles(strFolder)
+                For I = 0 To strcncfiles.GetUpperBound(0)
                     ' GetExtension includes the dot. Under Option Compare Text, ".BIG" also
                     ' matches.
-                    If System.IO.Path.GetExtension(strbad(I)) = ".big" Then
-                        strFileName = System.IO.Path.GetFileNameWithoutExtension(strbad(I))
+                    If System.IO.Path.GetExtension(strcncfiles(I)) = ".big" Then
+                        strFileName = System.IO.Path.GetFileNameWithoutExtension(strcncfiles(I))
                         If strFileName <> "AudioZH" And strFileName <> "AudioFrenchZH" And _
                         strFileName <> "FrenchZH" And strFileName <> "gensecZH" And strFileName <> "INIZH" _
                         And strFileName <> "MapsZH" And strFileName <> "MusicZH" And strFileName <> "shadersZH" _
@@ -292,10 +292,10 @@ Debug:
                 Next
             Case "CnC Generals"
                 strFolder = GetWorkingPath()
-                Dim strbad() As String = System.IO.Directory.GetFiles(strFolder)
-                For I = 0 To strbad.GetUpperBound(0)
-                    If System.IO.Path.GetExtension(strbad(I)) = ".big" Then
-                        strFileName = System.IO.Path.GetFileNameWithoutExtension(strbad(I))
+                Dim strcncfiles() As String = System.IO.Directory.GetFiles(strFolder)
+                For I = 0 To strcncfiles.GetUpperBound(0)
+                    If System.IO.Path.GetExtension(strcncfiles(I)) = ".big" Then
+                        strFileName = System.IO.Path.GetFileNameWithoutExtension(strcncfiles(I))
                         If strFileName <> "Audio" And strFileName <> "AudioFrench" And _
                         strFileName <> "French" And strFileName <> "gensec" And strFileName <> "INI" _
                         And strFileName <> "Maps" And strFileName <> "Music" And strFileName <> "shaders" _
